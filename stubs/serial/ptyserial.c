@@ -1,13 +1,17 @@
 /* Stand-in for a serial adapter's modem lines and parity, which a pty lacks; loaded with
  * LD_PRELOAD into the program and its tests, so that SerialPort can use a socat pty as its port.
- * TIOCMGET, TIOCMSET, TIOCMBIS and TIOCMBIC that fail with ENOTTY succeed, with no lines up.
+ * TIOCMGET, TIOCMSET, TIOCMBIS and TIOCMBIC that fail with ENOTTY succeed, with no lines up;
+ * so do TIOCGSERIAL and TIOCSSERIAL, which SerialPort uses for a speed such as 76800 that has no
+ * Bxxx constant, as an adapter that takes a custom divisor would.
  * A tcsetattr that fails only because the device drops PARENB and PARODD is done without them,
  * and tcgetattr on that same device gives them back, so SerialPort reads back what it set.
  * Everything else goes to libc unchanged. */
 #define _GNU_SOURCE
 #include <dlfcn.h>
 #include <errno.h>
+#include <linux/serial.h>
 #include <stdarg.h>
+#include <string.h>
 #include <sys/ioctl.h>
 #include <sys/stat.h>
 #include <termios.h>
@@ -38,9 +42,12 @@ int ioctl(int fd, unsigned long request, ...)
         real_ioctl = dlsym(RTLD_NEXT, "ioctl");
     result = real_ioctl(fd, request, arg);
     if (result < 0 && errno == ENOTTY &&
-        (request == TIOCMGET || request == TIOCMSET || request == TIOCMBIS || request == TIOCMBIC)) {
+        (request == TIOCMGET || request == TIOCMSET || request == TIOCMBIS || request == TIOCMBIC ||
+         request == TIOCGSERIAL || request == TIOCSSERIAL)) {
         if (request == TIOCMGET)
             *(int *)arg = 0;
+        if (request == TIOCGSERIAL)
+            memset(arg, 0, sizeof(struct serial_struct));
         return 0;
     }
     return result;
