@@ -1,5 +1,3 @@
-Imports MaxiCOM
-
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>

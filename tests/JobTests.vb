@@ -1,5 +1,3 @@
-Imports MaxiCOM
-
 ''' <summary>One test for each job of the form, against a meter stand-in on the form's own port.</summary>
 Public Class JobTests
 

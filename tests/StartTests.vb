@@ -1,5 +1,3 @@
-Imports MaxiCOM
-
 Public Class StartTests
 
     <Fact>
