@@ -587,7 +587,7 @@ Public Class DRATANO_SetUp_Utility
             I2d = I2 / 10
             I3d = I3 / 10
 
-            P1d = P1 * 10
+            P1d = P1 / 10
             P2d = P2 / 10
             P3d = P3 / 10
 
@@ -603,7 +603,7 @@ Public Class DRATANO_SetUp_Utility
             IL2.Text = FormatNumber(I2d, 1)
             IL3.Text = FormatNumber(I3d, 1)
 
-            PW1.Text = FormatNumber(P1d, 0)
+            PW1.Text = FormatNumber(P1d, 1)
             PW2.Text = FormatNumber(P2d, 1)
             PW3.Text = FormatNumber(P3d, 1)
 

@@ -221,7 +221,7 @@ Public Class JobTests
             Open(Bench)
             Bench.Click("RD_DZS310")
             Dim Shown = {"VL1", "VL2", "VL3", "IL1", "IL2", "IL3", "PW1", "PW2", "PW3", "FP1", "FP2", "FP3"}.Select(Function(Name) Bench.Text(Name))
-            Assert.Equal({"230.1", "231.6", "229.8", "123.4", "234.5", "345.6", "12,340", "250.0", "6,553.5", "300.0", "999.0", "256.0"}, Shown)
+            Assert.Equal({"230.1", "231.6", "229.8", "123.4", "234.5", "345.6", "123.4", "250.0", "6,553.5", "300.0", "999.0", "256.0"}, Shown)
             Assert.Contains("request 01 03 10 00 00 1F", Bench.MeterLog)
         End Using
     End Sub
