@@ -423,6 +423,9 @@ Public Class DRATANO_SetUp_Utility
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Read_CT.Click
 
 
+        ' Cleared first, so REG_RX(0) = 0 means that no reply came within the wait.
+        REG_RX(0) = 0
+
         ' 8198 is &H2006, so frame bytes 2 and 3 become &H20 and &H06.
         reg_init = 8198
         reg_nmr = 1
@@ -443,8 +446,7 @@ Public Class DRATANO_SetUp_Utility
         ' Blocks the UI thread; the reply must arrive within these 250 ms to be read below.
         System.Threading.Thread.Sleep(250)
 
-        ' REG_RX(0) holds the replying address, so non-zero means some reply was stored. Only RD
-        ' DZS 310 and FIND ADD clear it before sending.
+        ' REG_RX(0) holds the replying address, so non-zero means a reply was stored.
         If (REG_RX(0) = 0) Then
             Received.AppendText("DZS310 NO ACK" & vbLf)
         Else
@@ -674,6 +676,7 @@ Public Class DRATANO_SetUp_Utility
 
     Private Sub Read_PT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Read_PT.Click
 
+        REG_RX(0) = 0
         reg_init = 8197
         reg_nmr = 1
         modbus_frame(0) = add_slave
@@ -734,6 +737,7 @@ Public Class DRATANO_SetUp_Utility
 
     Private Sub Read_Wiring_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Read_Wiring.Click
 
+        REG_RX(0) = 0
         reg_init = 8196
         reg_nmr = 1
         modbus_frame(0) = add_slave

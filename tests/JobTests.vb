@@ -147,6 +147,10 @@ Public Class JobTests
             Bench.Choose("SLAVE_ADD", 1)
             Bench.Click("Read_CT")
             Assert.Equal("0400", Bench.Text("CT_rd"))
+
+            Bench.Choose("SLAVE_ADD", 2)
+            Bench.Click("Read_CT")
+            Assert.EndsWith("DZS310 NO ACK" & vbLf, Bench.Text("Received"))
         End Using
     End Sub
 
@@ -169,6 +173,10 @@ Public Class JobTests
             Open(Bench)
             Bench.Click("Read_PT")
             Assert.Equal("1234", Bench.Text("PT_rd"))
+
+            Bench.Choose("SLAVE_ADD", 2)
+            Bench.Click("Read_PT")
+            Assert.EndsWith("DZS310 NO ACK" & vbLf, Bench.Text("Received"))
         End Using
     End Sub
 
@@ -188,6 +196,10 @@ Public Class JobTests
             Open(Bench)
             Bench.Click("Read_Wiring")
             Assert.Equal("2LL", Bench.Text("WIRING_rd"))
+
+            Bench.Choose("SLAVE_ADD", 2)
+            Bench.Click("Read_Wiring")
+            Assert.EndsWith("DZS310 NO ACK" & vbLf, Bench.Text("Received"))
         End Using
     End Sub
 
