@@ -421,6 +421,10 @@ Public Class DRATANO_SetUp_Utility
     End Sub
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Read_CT.Click
+        If Not COMPort.IsOpen Then
+            MsgBox("No COM Port Selected")
+            Exit Sub
+        End If
 
 
         ' Cleared first, so REG_RX(0) = 0 means that no reply came within the wait.
@@ -461,6 +465,10 @@ Public Class DRATANO_SetUp_Utility
     End Sub
 
     Private Sub Button2_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Write_CT.Click
+        If Not COMPort.IsOpen Then
+            MsgBox("No COM Port Selected")
+            Exit Sub
+        End If
         Dim reg_loc As Integer
         Dim data_w As Integer
 
@@ -488,6 +496,10 @@ Public Class DRATANO_SetUp_Utility
 
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Write_ADD.Click
+        If Not COMPort.IsOpen Then
+            MsgBox("No COM Port Selected")
+            Exit Sub
+        End If
         Dim reg_loc As Integer
         Dim data_w As Integer
 
@@ -532,6 +544,10 @@ Public Class DRATANO_SetUp_Utility
     End Sub
 
     Private Sub Button4_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RD_DZS310.Click
+        If Not COMPort.IsOpen Then
+            MsgBox("No COM Port Selected")
+            Exit Sub
+        End If
 
         ' Clearing first makes REG_RX(0) = 0 mean that no reply came within the wait.
         For ii = 0 To 127
@@ -625,6 +641,10 @@ Public Class DRATANO_SetUp_Utility
     End Sub
 
     Private Sub Button2_Click_2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Buscar_add.Click
+        If Not COMPort.IsOpen Then
+            MsgBox("No COM Port Selected")
+            Exit Sub
+        End If
 
         Dim ii As Byte
 
@@ -675,6 +695,10 @@ Public Class DRATANO_SetUp_Utility
     End Sub
 
     Private Sub Read_PT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Read_PT.Click
+        If Not COMPort.IsOpen Then
+            MsgBox("No COM Port Selected")
+            Exit Sub
+        End If
 
         REG_RX(0) = 0
         reg_init = 8197
@@ -709,6 +733,10 @@ Public Class DRATANO_SetUp_Utility
     End Sub
 
     Private Sub Write_PT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Write_PT.Click
+        If Not COMPort.IsOpen Then
+            MsgBox("No COM Port Selected")
+            Exit Sub
+        End If
         Dim reg_loc As Integer
         Dim data_w As Integer
 
@@ -736,6 +764,10 @@ Public Class DRATANO_SetUp_Utility
     End Sub
 
     Private Sub Read_Wiring_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Read_Wiring.Click
+        If Not COMPort.IsOpen Then
+            MsgBox("No COM Port Selected")
+            Exit Sub
+        End If
 
         REG_RX(0) = 0
         reg_init = 8196
@@ -776,6 +808,10 @@ Public Class DRATANO_SetUp_Utility
     End Sub
 
     Private Sub WR_Wiring_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WR_Wiring.Click
+        If Not COMPort.IsOpen Then
+            MsgBox("No COM Port Selected")
+            Exit Sub
+        End If
         Dim reg_loc As Integer
         Dim data_w As Integer
 

@@ -13,19 +13,26 @@ Public Class JobTests
         Bench.WaitUntil(Function() Bench.MeterLog.Contains(Line))
     End Sub
 
+    ''' <summary>Starts Action and returns the text of the message box it shows, after OK.</summary>
+    Private Shared Function MessageOf(ByVal Bench As Bench, ByVal Action As Action) As String
+        Dim Message As String = Nothing
+        Bench.Answer(Action, Sub(Dialog)
+                                 Message = CStr(Dialog.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Dialog))
+                                 Bench.Press(Dialog, "OK")
+                             End Sub)
+        Return Message
+    End Function
+
     <Fact>
     Public Sub ComPortOpensTheChosenPortAndShowsWhyAPortCannotOpen()
         Const Unplugged = "/dev/ttyUSB39"
         Process.Start("ln", "-sf /nonexistent " & Unplugged).WaitForExit()
         Try
             Using Bench As New Bench("1")
-                Dim Message As String = Nothing
-                Bench.Answer(Bench.Choosing("COMPortsBox", Unplugged),
-                             Sub(Dialog)
-                                 Message = CStr(Dialog.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Dialog))
-                                 Bench.Press(Dialog, "OK")
-                             End Sub)
-                Assert.Equal("No such file or directory", Message)
+                For Each Name In {"Read_CT", "Write_CT", "Write_ADD", "RD_DZS310", "Buscar_add", "Read_PT", "Write_PT", "Read_Wiring", "WR_Wiring"}
+                    Assert.Equal("No COM Port Selected", MessageOf(Bench, Sub() Bench.Control(Of Button)(Name).PerformClick()))
+                Next
+                Assert.Equal("No such file or directory", MessageOf(Bench, Bench.Choosing("COMPortsBox", Unplugged)))
                 Assert.False(Bench.COMPort.IsOpen)
 
                 Open(Bench)
