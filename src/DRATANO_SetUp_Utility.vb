@@ -473,9 +473,12 @@ Public Class DRATANO_SetUp_Utility
         Dim data_w As Integer
 
         reg_loc = 8198
-        ' Integer.Parse throws on non-numeric text such as the initial "----". The high byte fits
-        ' a Byte only for values 0 to 65535.
-        data_w = Integer.Parse(CT_Value.Text)
+        ' Only 0 to 65535 fits the frame's two value bytes; other text, such as the initial
+        ' "----", is refused.
+        If Not UShort.TryParse(CT_Value.Text, data_w) Then
+            MsgBox("CT value must be a number from 0 to 65535")
+            Exit Sub
+        End If
         ' Function 6 frame: address, 6, register high and low, value high and low, CRC low and
         ' high, eight bytes in all. No reply is awaited; any answer only appears in the monitor.
         modbus_frame(0) = add_slave
@@ -742,7 +745,10 @@ Public Class DRATANO_SetUp_Utility
 
         reg_loc = 8197
         ' Same parsing and range rule as the CT value.
-        data_w = Integer.Parse(PT_Value.Text)
+        If Not UShort.TryParse(PT_Value.Text, data_w) Then
+            MsgBox("PT value must be a number from 0 to 65535")
+            Exit Sub
+        End If
         modbus_frame(0) = add_slave
         modbus_frame(1) = 6
         modbus_frame(2) = reg_loc >> 8
