@@ -339,7 +339,7 @@ Public Class DRATANO_SetUp_Utility
 
     End Sub
 
-    Private Sub add_Label_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label_Slave_Add.Click
+    Private Sub Label_Slave_Add_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label_Slave_Add.Click
 
     End Sub
 
@@ -420,7 +420,7 @@ Public Class DRATANO_SetUp_Utility
 
     End Sub
 
-    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Read_CT.Click
+    Private Sub Read_CT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Read_CT.Click
         If Not COMPort.IsOpen Then
             MsgBox("No COM Port Selected")
             Exit Sub
@@ -464,7 +464,7 @@ Public Class DRATANO_SetUp_Utility
 
     End Sub
 
-    Private Sub Button2_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Write_CT.Click
+    Private Sub Write_CT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Write_CT.Click
         If Not COMPort.IsOpen Then
             MsgBox("No COM Port Selected")
             Exit Sub
@@ -498,7 +498,7 @@ Public Class DRATANO_SetUp_Utility
     End Sub
 
 
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Write_ADD.Click
+    Private Sub Write_ADD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Write_ADD.Click
         If Not COMPort.IsOpen Then
             MsgBox("No COM Port Selected")
             Exit Sub
@@ -525,7 +525,7 @@ Public Class DRATANO_SetUp_Utility
 
     End Sub
 
-    Private Sub TextBox1_TextChanged_4(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CT_Value.TextChanged
+    Private Sub CT_Value_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CT_Value.TextChanged
 
     End Sub
 
@@ -537,7 +537,7 @@ Public Class DRATANO_SetUp_Utility
 
     End Sub
 
-    Private Sub RD_DZS310_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ShowTestVoltages(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
         TESTd = TESTd + 2.13
         VL1.Text = Format(TESTd, "000.0")
@@ -546,7 +546,7 @@ Public Class DRATANO_SetUp_Utility
 
     End Sub
 
-    Private Sub Button4_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RD_DZS310.Click
+    Private Sub RD_DZS310_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RD_DZS310.Click
         If Not COMPort.IsOpen Then
             MsgBox("No COM Port Selected")
             Exit Sub
@@ -637,13 +637,13 @@ Public Class DRATANO_SetUp_Utility
 
     End Sub
 
-    Private Sub ComboBox1_SelectedIndexChanged_2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SLAVE_ADD_NEW.SelectedIndexChanged
+    Private Sub SLAVE_ADD_NEW_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SLAVE_ADD_NEW.SelectedIndexChanged
 
         add_slave_new = CByte(SLAVE_ADD_NEW.SelectedItem)
 
     End Sub
 
-    Private Sub Button2_Click_2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Buscar_add.Click
+    Private Sub Buscar_add_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Buscar_add.Click
         If Not COMPort.IsOpen Then
             MsgBox("No COM Port Selected")
             Exit Sub
@@ -845,7 +845,7 @@ Public Class DRATANO_SetUp_Utility
 
     End Sub
 
-    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WIRING_NEW.SelectedIndexChanged
+    Private Sub WIRING_NEW_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WIRING_NEW.SelectedIndexChanged
 
     End Sub
 
