@@ -24,11 +24,11 @@ Partial Class DRATANO_SetUp_Utility
         Me.COMPortsBox = New System.Windows.Forms.ComboBox()
         Me.ComPortLabel = New System.Windows.Forms.Label()
         Me.ClearButton = New System.Windows.Forms.Button()
-        Me.Button1 = New System.Windows.Forms.Button()
+        Me.SaveButton = New System.Windows.Forms.Button()
         Me.SLAVE_ADD = New System.Windows.Forms.ComboBox()
         Me.Label_Slave_Add = New System.Windows.Forms.Label()
         Me.baudios_select = New System.Windows.Forms.ComboBox()
-        Me.ComboBox4 = New System.Windows.Forms.ComboBox()
+        Me.line_format_select = New System.Windows.Forms.ComboBox()
         Me.Label3 = New System.Windows.Forms.Label()
         Me.Label4 = New System.Windows.Forms.Label()
         Me.Label5 = New System.Windows.Forms.Label()
@@ -135,18 +135,18 @@ Partial Class DRATANO_SetUp_Utility
         Me.ClearButton.Text = "CLEAR"
         Me.ClearButton.UseVisualStyleBackColor = False
         '
-        'Button1
+        'SaveButton
         '
-        Me.Button1.BackColor = System.Drawing.Color.Yellow
-        Me.Button1.FlatStyle = System.Windows.Forms.FlatStyle.Flat
-        Me.Button1.Font = New System.Drawing.Font("Courier New", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Button1.Location = New System.Drawing.Point(85, 179)
-        Me.Button1.Margin = New System.Windows.Forms.Padding(5, 4, 5, 4)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(72, 23)
-        Me.Button1.TabIndex = 21
-        Me.Button1.Text = "SAVE"
-        Me.Button1.UseVisualStyleBackColor = False
+        Me.SaveButton.BackColor = System.Drawing.Color.Yellow
+        Me.SaveButton.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.SaveButton.Font = New System.Drawing.Font("Courier New", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.SaveButton.Location = New System.Drawing.Point(85, 179)
+        Me.SaveButton.Margin = New System.Windows.Forms.Padding(5, 4, 5, 4)
+        Me.SaveButton.Name = "SaveButton"
+        Me.SaveButton.Size = New System.Drawing.Size(72, 23)
+        Me.SaveButton.TabIndex = 21
+        Me.SaveButton.Text = "SAVE"
+        Me.SaveButton.UseVisualStyleBackColor = False
         '
         'SLAVE_ADD
         '
@@ -183,16 +183,16 @@ Partial Class DRATANO_SetUp_Utility
         Me.baudios_select.Tag = ""
         Me.baudios_select.Text = "9600"
         '
-        'ComboBox4
+        'line_format_select
         '
-        Me.ComboBox4.BackColor = System.Drawing.Color.DeepSkyBlue
-        Me.ComboBox4.FormattingEnabled = True
-        Me.ComboBox4.Location = New System.Drawing.Point(398, 7)
-        Me.ComboBox4.Margin = New System.Windows.Forms.Padding(5, 4, 5, 4)
-        Me.ComboBox4.Name = "ComboBox4"
-        Me.ComboBox4.Size = New System.Drawing.Size(52, 24)
-        Me.ComboBox4.TabIndex = 217
-        Me.ComboBox4.Text = "8N1"
+        Me.line_format_select.BackColor = System.Drawing.Color.DeepSkyBlue
+        Me.line_format_select.FormattingEnabled = True
+        Me.line_format_select.Location = New System.Drawing.Point(398, 7)
+        Me.line_format_select.Margin = New System.Windows.Forms.Padding(5, 4, 5, 4)
+        Me.line_format_select.Name = "line_format_select"
+        Me.line_format_select.Size = New System.Drawing.Size(52, 24)
+        Me.line_format_select.TabIndex = 217
+        Me.line_format_select.Text = "8N1"
         '
         'Label3
         '
@@ -755,11 +755,11 @@ Partial Class DRATANO_SetUp_Utility
         Me.Controls.Add(Me.Label5)
         Me.Controls.Add(Me.Label4)
         Me.Controls.Add(Me.Label3)
-        Me.Controls.Add(Me.ComboBox4)
+        Me.Controls.Add(Me.line_format_select)
         Me.Controls.Add(Me.baudios_select)
         Me.Controls.Add(Me.Label_Slave_Add)
         Me.Controls.Add(Me.SLAVE_ADD)
-        Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.SaveButton)
         Me.Controls.Add(Me.ClearButton)
         Me.Controls.Add(Me.ComPortLabel)
         Me.Controls.Add(Me.COMPortsBox)
@@ -789,11 +789,11 @@ Partial Class DRATANO_SetUp_Utility
         ' Add any initialization after the InitializeComponent() call.
 
     End Sub
-    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents SaveButton As System.Windows.Forms.Button
     Friend WithEvents SLAVE_ADD As System.Windows.Forms.ComboBox
     Friend WithEvents Label_Slave_Add As System.Windows.Forms.Label
     Friend WithEvents baudios_select As System.Windows.Forms.ComboBox
-    Friend WithEvents ComboBox4 As System.Windows.Forms.ComboBox
+    Friend WithEvents line_format_select As System.Windows.Forms.ComboBox
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents Label4 As System.Windows.Forms.Label
     Friend WithEvents Label5 As System.Windows.Forms.Label

@@ -133,8 +133,8 @@ Public Class DRATANO_SetUp_Utility
             System.Threading.Thread.Sleep(200)  'allow time for the port to be released
         End If
 
-        ' Line settings are reset to 9600 8N1 here whatever baudios_select and ComboBox4 show;
-        ' those apply again only when their selection changes.
+        ' Line settings are reset to 9600 8N1 here whatever baudios_select and line_format_select
+        ' show; those apply again only when their selection changes.
         COMPort.PortName = COMPortsBox.Text
         COMPort.BaudRate = 9600
         COMPort.Parity = IO.Ports.Parity.None
@@ -183,9 +183,9 @@ Public Class DRATANO_SetUp_Utility
         WIRING_NEW.Items.Add("3LN")
         WIRING_NEW.Items.Add("2LL")
 
-        ComboBox4.Items.Add("8E1")
-        ComboBox4.Items.Add("8N1")
-        ComboBox4.Items.Add("8O1")
+        line_format_select.Items.Add("8E1")
+        line_format_select.Items.Add("8N1")
+        line_format_select.Items.Add("8O1")
 
         baudios_select.Items.Add(300)
         baudios_select.Items.Add(1200)
@@ -237,7 +237,7 @@ Public Class DRATANO_SetUp_Utility
         End If
     End Sub
 
-    Private Sub SaveText(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub SaveText(ByVal sender As Object, ByVal e As System.EventArgs) Handles SaveButton.Click
         Dim SaveTextFileDialog As New SaveFileDialog()
         SaveTextFileDialog.Filter = "Text Files (*.txt)|*.txt"
         SaveTextFileDialog.Title = "Save Received As"
@@ -379,11 +379,11 @@ Public Class DRATANO_SetUp_Utility
 
     End Sub
 
-    Private Sub ComboBox4_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox4.SelectedIndexChanged
+    Private Sub line_format_select_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles line_format_select.SelectedIndexChanged
 
         Dim wrk_str As String
 
-        wrk_str = ComboBox4.SelectedItem
+        wrk_str = line_format_select.SelectedItem
         If wrk_str = "8E1" Then
             COMPort.Parity = IO.Ports.Parity.Even
             COMPort.StopBits = IO.Ports.StopBits.One

@@ -58,11 +58,11 @@ Public Class JobTests
     Public Sub LineFormatSetsTheOpenPortsParity()
         Using Bench As New Bench("1")
             Open(Bench)
-            Bench.Choose("ComboBox4", "8E1")
+            Bench.Choose("line_format_select", "8E1")
             Assert.Equal(IO.Ports.Parity.Even, Bench.COMPort.Parity)
-            Bench.Choose("ComboBox4", "8O1")
+            Bench.Choose("line_format_select", "8O1")
             Assert.Equal(IO.Ports.Parity.Odd, Bench.COMPort.Parity)
-            Bench.Choose("ComboBox4", "8N1")
+            Bench.Choose("line_format_select", "8N1")
             Assert.Equal(IO.Ports.Parity.None, Bench.COMPort.Parity)
             Assert.True(Bench.COMPort.IsOpen)
         End Using
@@ -93,7 +93,7 @@ Public Class JobTests
         Try
             Using Bench As New Bench(Nothing)
                 Bench.TypeText("Received", "01 03 02 01 90 B9 B8")
-                Bench.Answer(Sub() Bench.Control(Of Button)("Button1").PerformClick(),
+                Bench.Answer(Sub() Bench.Control(Of Button)("SaveButton").PerformClick(),
                              Sub(Dialog)
                                  Assert.Equal("Save Received As", Dialog.Text)
                                  Bench.Descendants(Dialog).OfType(Of ComboBox)().First(Function(Box) Box.GetType() Is GetType(ComboBox) AndAlso Box.DropDownStyle = ComboBoxStyle.DropDown).Text = Saved

@@ -26,7 +26,7 @@ Public Class StartTests
             Assert.Equal(Addresses, Items("SLAVE_ADD"))
             Assert.Equal(Addresses, Items("SLAVE_ADD_NEW"))
             Assert.Equal({"300", "1200", "2400", "4800", "9600", "19200", "38400", "57600", "76800", "115200"}, Items("baudios_select"))
-            Assert.Equal({"8E1", "8N1", "8O1"}, Items("ComboBox4"))
+            Assert.Equal({"8E1", "8N1", "8O1"}, Items("line_format_select"))
             Assert.Equal({"3LN", "2LL"}, Items("WIRING_NEW"))
         Finally
             Main.Invoke(Sub() Main.Dispose())
