@@ -111,12 +111,12 @@ Public Class DRATANO_SetUp_Utility
 
     Private Sub Display()  'This sub allows the .invoke to use a non-shared method
         ' Each burst ends with CR LF LF, leaving a blank line between bursts in the monitor.
-        RXArray(RXCnt) = Chr(13)
+        RXArray(RXCnt) = vbCr
         RXCnt = RXCnt + 1
-        RXArray(RXCnt) = Chr(10)
+        RXArray(RXCnt) = vbLf
         RXCnt = RXCnt + 1
 
-        RXArray(RXCnt) = Chr(10)
+        RXArray(RXCnt) = vbLf
         RXCnt = RXCnt + 1
 
         Received.AppendText(New String(RXArray, 0, RXCnt))
