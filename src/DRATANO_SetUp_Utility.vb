@@ -275,15 +275,15 @@ Public Class DRATANO_SetUp_Utility
     ''' </summary>
     Function crc_calc(ByVal largo As Byte) As Boolean
 
-        Dim lenght As Byte
+        Dim frame_index As Byte
         Dim jj As Byte
         Dim current_carry As Boolean
 
         Dim crc_value As UInteger
         ' The Modbus CRC starts from &HFFFF.
         crc_value = 65535
-        For lenght = 0 To largo
-            crc_value = crc_value Xor modbus_frame(lenght)
+        For frame_index = 0 To largo
+            crc_value = crc_value Xor modbus_frame(frame_index)
             For jj = 0 To 7
                 current_carry = (crc_value And &H1) <> 0
                 crc_value = crc_value >> 1
